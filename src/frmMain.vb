@@ -80,7 +80,7 @@ Public Class frmMain
             needRestart = Install_CBFS(strPath)
 
             If needRestart = False Then
-                If UpdateDriverStatus(1) <> "Driver não instalado." Then
+                If UpdateDriverStatus(1) <> "Driver não instalado" Then
                     StartToolStripMenuItem.Enabled = True
                 End If
             End If
@@ -202,7 +202,7 @@ Public Class frmMain
         ' On success the cursor is restored in RunWorkerCompleted, because Exit Function skips the
         ' reset below.
         Me.Cursor = Cursors.WaitCursor
-        resposta = ParseLoginRequest(My.Settings.User, Decrypt(My.Settings.Password, "YOUR_ENCRYPTION_KEY"))
+        resposta = ParseLoginRequest(My.Settings.User, Decrypt(My.Settings.Password, "ENCRYPTION_KEY_PLACEHOLDER"))
 
         ' A two-character reply is an error code such as "-2". Anything else is a pipe-separated
         ' record that must have at least six fields, since indexes 1 to 5 are read.
