@@ -11,6 +11,14 @@ Namespace My
             End Get
         End Property
 
+        ' Mono saves a setting that still holds its default value as empty, so each is set first.
+        Public Overrides Sub Save()
+            For Each setting As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me.Item(setting.Name) = Me.Item(setting.Name)
+            Next
+            MyBase.Save()
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")> _
         Public Property User() As String
             Get
