@@ -39,27 +39,32 @@ Module mdlFunctions
     End Function
 
     ''' <summary>
-    ''' How many processes of that name run. Mono names every managed process after its runtime, so
-    ''' the program file in a process's command line counts too.
+    ''' How many processes of that name run. Mono names every other managed process after its
+    ''' runtime, so for those the program that the runtime runs counts.
     ''' </summary>
     Public Function SearchProcess(ByVal name As String) As Integer
         Dim count As Integer
         For Each p As Process In Process.GetProcesses()
-            If p.ProcessName = name OrElse CommandLineRuns(p.Id, name) Then
+            If Runs(p, name) Then
                 count += 1
             End If
         Next
         Return count
     End Function
 
-    Private Function CommandLineRuns(ByVal id As Integer, ByVal name As String) As Boolean
+    Private Function Runs(ByVal p As Process, ByVal name As String) As Boolean
         Try
-            For Each arg As String In File.ReadAllText("/proc/" & id & "/cmdline").Split(Chr(0))
-                If arg.EndsWith(".exe") Then
-                    Return Path.GetFileNameWithoutExtension(arg) = name
-                End If
-            Next
+            If p.ProcessName = name Then
+                Return True
+            ElseIf p.ProcessName.StartsWith("mono") Then
+                For Each arg As String In File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(Chr(0)).Skip(1)
+                    If Not arg.StartsWith("-") Then
+                        Return Path.GetFileNameWithoutExtension(arg.Replace("\"c, "/"c)) = name
+                    End If
+                Next
+            End If
         Catch ex As Exception
+            ' The process ended meanwhile.
         End Try
         Return False
     End Function
