@@ -84,9 +84,8 @@ Public Class JobTests
                        Raise(main, "NotifyIcon_MouseMove", click)
                        Assert.Equal(strPN & vbCrLf & SearchTxt("frmMain@Msgbox6"), main.NotifyIcon.Text)
                        Raise(main, "NotifyIcon_MouseDoubleClick", click)
-                       Assert.True(WaitFor(Function() IO.File.Exists(folder & "/opened")))
+                       Assert.True(WaitFor(Function() IO.File.Exists(folder & "/opened") AndAlso IO.File.ReadAllText(folder & "/opened").Trim() = "Z:"))
                    End Sub)
-        Assert.Equal("Z:", IO.File.ReadAllText(folder & "/opened").Trim())
     End Sub
 
     <Fact>
