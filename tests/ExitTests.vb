@@ -35,7 +35,9 @@ Public Class ExitTests
         Microsoft.Win32.Registry.SetValue(VCRuntimeKey, "Installed", 1)
         Dim sylavo As Process = Process.Start(info)
         Try
+            ' The tray icon docks while frmMain loads.
             WaitForWindow("^SylaVo Beta$")
+            Threading.Thread.Sleep(2000)
             Dim icon As String = (CInt(Xdo("getdisplaygeometry").Split(" "c)(0)) - 14) & " 11"
             Xdo("mousemove " & icon & " click 3")
             Xdo("key Down Return")
