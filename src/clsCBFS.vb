@@ -52,9 +52,6 @@ Public Class clsCBFS
         FatControlStartInfo = New ProcessStartInfo(strPath & "FatControl.exe", arguments)
         FatControlStartInfo.UseShellExecute = False
         FatControlStartInfo.CreateNoWindow = Not Debug
-        If Not Debug Then
-            FatControlStartInfo.WindowStyle = ProcessWindowStyle.Hidden
-        End If
     End Function
 
 End Class
