@@ -32,6 +32,7 @@ Public Class frmLogon
         path.AddArc(arcRectBottom, 360, 90)
 
         Me.Region = New Region(path)
+        path.Dispose()
 
     End Sub
 
@@ -99,12 +100,16 @@ Public Class frmLogon
     End Sub
 
     Private Sub txtUser_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUser.GotFocus
-        Me.txtUser.Text = ""
+        If Me.txtUser.Text = SearchTxt("frmlogon@txtUser") Then
+            Me.txtUser.Text = ""
+        End If
         Me.txtUser.ForeColor = Color.Black
     End Sub
 
     Private Sub txtPassword_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPassword.GotFocus
-        Me.txtPassword.Text = ""
+        If Me.txtPassword.Text = SearchTxt("frmlogon@txtPassword") Then
+            Me.txtPassword.Text = ""
+        End If
         Me.txtPassword.PasswordChar = "*"
         Me.txtPassword.ForeColor = Color.Black
         Me.btnLogin.Enabled = True

@@ -23,7 +23,7 @@ Public Class frmMain
 
         ' Da um tempo pra FatControl detectar que está desconectando
 
-        If oCBFS.Status = 1 Then
+        If oCBFS.Status = 1 And Not BackgroundWorker.IsBusy Then
             BackgroundWorker.RunWorkerAsync()
         End If
 
@@ -31,7 +31,7 @@ Public Class frmMain
         ' seconds.
         NotifyIcon.Dispose()
 
-        If SearchProcess("FatControl") Then
+        If SearchProcess("FatControl") Or oCBFS.Status = 1 Then
             System.Threading.Thread.Sleep(20000)
         End If
 

@@ -4,6 +4,8 @@ Public Class frmSettings
 
     Private strPN As String = "SylaVo Beta " & Application.ProductVersion
     Private strAppPath As String = Application.StartupPath & "\"
+    'linguagem de antes, que volta quando o formulário fecha sem salvar
+    Private strLanguage As String = My.Settings.Language
 
 
     Private Sub frmSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -78,6 +80,7 @@ Public Class frmSettings
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        My.Settings.Language = strLanguage
         Me.Close()
     End Sub
 

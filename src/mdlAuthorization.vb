@@ -16,7 +16,7 @@ Module mdlAuthorization
             Dim DefaultEncoding As Encoding
 
             RequestString = "http://auth.example/login.php?login=" _
-            & strLogin & "|" & strSenha & "|" & Application.ProductVersion.Replace(".", "")
+            & Uri.EscapeDataString(strLogin) & "|" & Uri.EscapeDataString(strSenha) & "|" & Application.ProductVersion.Replace(".", "")
 
             ' Configura a requisição do objeto com a string passada
             RequestObj = WebRequest.Create(RequestString)

@@ -8,6 +8,14 @@ Public Class JobTests
     <Fact>
     Sub FirstStartInstallsTheDriverOnceAndEnablesLogin()
         Registry.LocalMachine.DeleteSubKeyTree(DriverKey, False)
+        ' Without its package the install fails, and Login stays off.
+        Dim cab As String = Application.StartupPath & "/cbfs.cab"
+        IO.File.Move(cab, cab & ".away")
+        Try
+            OnUIThread(Sub() Assert.False(ShowMain().StartToolStripMenuItem.Enabled))
+        Finally
+            IO.File.Move(cab & ".away", cab)
+        End Try
         Dim installs As Integer = LogLines("CBFS driver installed.")
 
         For Each start As Integer In {1, 2}
@@ -32,6 +40,10 @@ Public Class JobTests
                        Assert.Equal("demo123", logon.txtPassword.Text)
                        Assert.Equal(logon.Width, logo.Width)
                        Assert.InRange(logon.Top - logo.Bottom, 0, 10)
+                       logon.txtPassword.Focus()
+                       logon.txtUser.Focus()
+                       Assert.Equal("demo", logon.txtUser.Text)
+                       Assert.Equal("demo123", logon.txtPassword.Text)
 
                        logon.txtUser.Text = ""
                        Assert.Equal(SearchTxt("frmlogon@Msgbox1"), MessageBoxText(AddressOf logon.btnLogin.PerformClick))
@@ -45,6 +57,7 @@ Public Class JobTests
         Dim server As Process = StartAuthServer()
         Try
             OnUIThread(Sub()
+                           Assert.StartsWith("ana|", ParseLoginRequest("ana", "um & dois #3+4"))
                            SaveLogin("demo", "demo123")
                            Dim main As frmMain = ShowMain()
                            main.StartToolStripMenuItem.PerformClick()

@@ -31,8 +31,10 @@ Module Program
     End Sub
 
     Private Function Answer(ByVal requestLine As String, ByVal accounts() As String) As String
-        Dim query As String = Uri.UnescapeDataString(requestLine.Split(" "c)(1))
-        Dim login() As String = query.Substring(query.IndexOf("login=") + 6).Split("|"c)
+        ' The login parameter ends at the next "&"; its value is then decoded as a web server does.
+        Dim query As String = requestLine.Split(" "c)(1)
+        Dim value As String = query.Substring(query.IndexOf("login=") + 6).Split("&"c)(0)
+        Dim login() As String = Uri.UnescapeDataString(value.Replace("+", " ")).Split("|"c)
         Console.WriteLine("AuthServer: login of " & login(0))
 
         For Each account As String In accounts
