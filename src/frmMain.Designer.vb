@@ -29,11 +29,11 @@ Partial Class frmMain
         Me.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.StartToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.StopToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ConfiguracoesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AjudaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConsigaMaisToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.InstallToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.SobreToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EndToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.BackgroundWorker = New System.ComponentModel.BackgroundWorker()
@@ -88,7 +88,7 @@ Partial Class frmMain
         '
         'ContextMenuStrip
         '
-        Me.ContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StartToolStripMenuItem, Me.ToolStripSeparator1, Me.StopToolStripMenuItem, Me.AjudaToolStripMenuItem, Me.ConsigaMaisToolStripMenuItem, Me.ToolStripMenuItem2, Me.InstallToolStripMenuItem, Me.EndToolStripMenuItem})
+        Me.ContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StartToolStripMenuItem, Me.ToolStripSeparator1, Me.ConfiguracoesToolStripMenuItem, Me.AjudaToolStripMenuItem, Me.ConsigaMaisToolStripMenuItem, Me.ToolStripSeparator2, Me.SobreToolStripMenuItem, Me.EndToolStripMenuItem})
         Me.ContextMenuStrip.Name = "ContextMenuStrip"
         Me.ContextMenuStrip.Size = New System.Drawing.Size(190, 170)
         '
@@ -106,12 +106,12 @@ Partial Class frmMain
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(186, 6)
         '
-        'StopToolStripMenuItem
+        'ConfiguracoesToolStripMenuItem
         '
-        Me.StopToolStripMenuItem.Image = CType(resources.GetObject("StopToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.StopToolStripMenuItem.Name = "StopToolStripMenuItem"
-        Me.StopToolStripMenuItem.Size = New System.Drawing.Size(189, 22)
-        Me.StopToolStripMenuItem.Text = "Configurações"
+        Me.ConfiguracoesToolStripMenuItem.Image = CType(resources.GetObject("ConfiguracoesToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.ConfiguracoesToolStripMenuItem.Name = "ConfiguracoesToolStripMenuItem"
+        Me.ConfiguracoesToolStripMenuItem.Size = New System.Drawing.Size(189, 22)
+        Me.ConfiguracoesToolStripMenuItem.Text = "Configurações"
         '
         'AjudaToolStripMenuItem
         '
@@ -128,17 +128,17 @@ Partial Class frmMain
         Me.ConsigaMaisToolStripMenuItem.Text = "Consiga muito mais..."
         Me.ConsigaMaisToolStripMenuItem.Visible = False
         '
-        'ToolStripMenuItem2
+        'ToolStripSeparator2
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(186, 6)
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(186, 6)
         '
-        'InstallToolStripMenuItem
+        'SobreToolStripMenuItem
         '
-        Me.InstallToolStripMenuItem.Image = CType(resources.GetObject("InstallToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.InstallToolStripMenuItem.Name = "InstallToolStripMenuItem"
-        Me.InstallToolStripMenuItem.Size = New System.Drawing.Size(189, 22)
-        Me.InstallToolStripMenuItem.Text = "Sobre"
+        Me.SobreToolStripMenuItem.Image = CType(resources.GetObject("SobreToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.SobreToolStripMenuItem.Name = "SobreToolStripMenuItem"
+        Me.SobreToolStripMenuItem.Size = New System.Drawing.Size(189, 22)
+        Me.SobreToolStripMenuItem.Text = "Sobre"
         '
         'EndToolStripMenuItem
         '
@@ -179,8 +179,8 @@ Partial Class frmMain
     Friend WithEvents CallbackFileSystem As CallbackFS.CallbackFileSystem
     Friend WithEvents NotifyIcon As System.Windows.Forms.NotifyIcon
     Friend WithEvents StartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents StopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents InstallToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConfiguracoesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SobreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EndToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
@@ -191,6 +191,6 @@ Partial Class frmMain
     Friend WithEvents ContextMenuStrip As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents AjudaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ConsigaMaisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
 
 End Class

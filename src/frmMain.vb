@@ -124,13 +124,9 @@ Public Class frmMain
 
     End Sub
 
-    ''' <summary>
-    ''' Item names do not match their roles: StopToolStripMenuItem opens settings and
-    ''' InstallToolStripMenuItem opens about.
-    ''' </summary>
     Public Sub ChangeFrmMainUILanguage()
-        StopToolStripMenuItem.Text = SearchTxt("frmMain@Configuracoes")
-        InstallToolStripMenuItem.Text = SearchTxt("frmMain@Sobre")
+        ConfiguracoesToolStripMenuItem.Text = SearchTxt("frmMain@Configuracoes")
+        SobreToolStripMenuItem.Text = SearchTxt("frmMain@Sobre")
         AjudaToolStripMenuItem.Text = SearchTxt("frmMain@Ajuda")
         ConsigaMaisToolStripMenuItem.Text = SearchTxt("frmMain@ConsigaMais")
         EndToolStripMenuItem.Text = SearchTxt("frmMain@Sair")
@@ -140,7 +136,7 @@ Public Class frmMain
         Me.Close()
     End Sub
 
-    Private Sub InstallToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InstallToolStripMenuItem.Click
+    Private Sub SobreToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SobreToolStripMenuItem.Click
         frmAbout.Show()
     End Sub
 
@@ -163,7 +159,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub StartToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartToolStripMenuItem.Click
+    Private Sub StartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartToolStripMenuItem.Click
 
         If StartToolStripMenuItem.Text = "Login" Then
             frmLogon.Show()
@@ -293,7 +289,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub StopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopToolStripMenuItem.Click
+    Private Sub ConfiguracoesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfiguracoesToolStripMenuItem.Click
         frmSettings.Show()
     End Sub
 
@@ -301,7 +297,7 @@ Public Class frmMain
         System.Diagnostics.Process.Start("http://www.cloudvault.example/forum")
     End Sub
 
-    Private Sub ExtendaOTempoDeSeusArqivosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsigaMaisToolStripMenuItem.Click
+    Private Sub ConsigaMaisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsigaMaisToolStripMenuItem.Click
         System.Diagnostics.Process.Start("http://www.cloudvault.example/mais.php")
     End Sub
 

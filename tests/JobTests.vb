@@ -23,7 +23,7 @@ Public Class JobTests
                            Dim main As frmMain = ShowMain()
                            Assert.True(main.StartToolStripMenuItem.Enabled)
                            Assert.Same(main.m_icoDisabled, main.NotifyIcon.Icon)
-                           Assert.Equal("Configurações", main.StopToolStripMenuItem.Text)
+                           Assert.Equal("Configurações", main.ConfiguracoesToolStripMenuItem.Text)
                        End Sub)
         Next
         Assert.Equal(installs + 1, LogLines("CBFS driver installed."))
@@ -105,7 +105,7 @@ Public Class JobTests
     Sub SettingsListFreeDrivesAndSaveTheLanguage()
         OnUIThread(Sub()
                        Dim main As frmMain = ShowMain()
-                       main.StopToolStripMenuItem.PerformClick()
+                       main.ConfiguracoesToolStripMenuItem.PerformClick()
                        Dim settings As frmSettings = SylaVo.My.Forms.frmSettings
                        Assert.Equal(23, settings.cboDriver.Items.Count)
                        Assert.Equal("C:", settings.cboDriver.Items(0))
@@ -115,7 +115,7 @@ Public Class JobTests
                        Assert.Equal("Language:", settings.lblLanguage.Text)
                        main.StartToolStripMenuItem.Text = "Logout"
                        Assert.Equal(SearchTxt("frmSettings@txtMessage1"), MessageBoxText(AddressOf settings.btnSave.PerformClick))
-                       Assert.Equal("Settings", main.StopToolStripMenuItem.Text)
+                       Assert.Equal("Settings", main.ConfiguracoesToolStripMenuItem.Text)
                        SylaVo.My.Settings.Reload()
                        Assert.Equal("English", SylaVo.My.Settings.Language)
                        Assert.Equal("Z:", SylaVo.My.Settings.DriverLetter)
@@ -125,7 +125,7 @@ Public Class JobTests
     <Fact>
     Sub AboutShowsTheVersionAndCloses()
         OnUIThread(Sub()
-                       ShowMain().InstallToolStripMenuItem.PerformClick()
+                       ShowMain().SobreToolStripMenuItem.PerformClick()
                        Dim about As frmAbout = Application.OpenForms.OfType(Of frmAbout).Single()
                        Assert.Equal(strPN, about.lblProduct.Text)
                        about.btnOk.PerformClick()
