@@ -67,7 +67,7 @@ Public Class frmLogon
         Me.lblNaoUsuario.Text = SearchTxt("frmlogon@lblNaoUsuario")
     End Sub
 
-    Private Sub bntLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLogin.Click
+    Private Sub btnLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLogin.Click
         If Me.txtUser.Text.Length = 0 Then
             MsgBox(SearchTxt("frmlogon@Msgbox1"), MsgBoxStyle.Information, strPN)
             Me.btnLogin.Enabled = False
@@ -95,7 +95,7 @@ Public Class frmLogon
         End If
     End Sub
 
-    Private Sub bntFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFechar.Click
+    Private Sub btnFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFechar.Click
         Me.Close()
     End Sub
 
@@ -115,7 +115,7 @@ Public Class frmLogon
         Me.btnLogin.Enabled = True
     End Sub
 
-    Private Sub bntCriarConta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCriarConta.Click
+    Private Sub btnCriarConta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCriarConta.Click
         Process.Start("http://www.cloudstore.example/registro.php")
     End Sub
 

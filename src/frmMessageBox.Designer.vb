@@ -27,7 +27,7 @@ Partial Class frmMessageBox
         Me.lblTituloErro = New System.Windows.Forms.Label
         Me.txtErro = New System.Windows.Forms.TextBox
         Me.llbErro = New System.Windows.Forms.LinkLabel
-        Me.bntOk = New System.Windows.Forms.Button
+        Me.btnOk = New System.Windows.Forms.Button
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -72,21 +72,21 @@ Partial Class frmMessageBox
         Me.llbErro.TabStop = True
         Me.llbErro.Text = "Para instruções de como resolver o problema, clique aqui."
         '
-        'bntOk
+        'btnOk
         '
-        Me.bntOk.Location = New System.Drawing.Point(384, 150)
-        Me.bntOk.Name = "bntOk"
-        Me.bntOk.Size = New System.Drawing.Size(75, 29)
-        Me.bntOk.TabIndex = 0
-        Me.bntOk.Text = "OK"
-        Me.bntOk.UseVisualStyleBackColor = True
+        Me.btnOk.Location = New System.Drawing.Point(384, 150)
+        Me.btnOk.Name = "btnOk"
+        Me.btnOk.Size = New System.Drawing.Size(75, 29)
+        Me.btnOk.TabIndex = 0
+        Me.btnOk.Text = "OK"
+        Me.btnOk.UseVisualStyleBackColor = True
         '
         'frmMessageBox
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(478, 187)
-        Me.Controls.Add(Me.bntOk)
+        Me.Controls.Add(Me.btnOk)
         Me.Controls.Add(Me.llbErro)
         Me.Controls.Add(Me.txtErro)
         Me.Controls.Add(Me.lblTituloErro)
@@ -107,5 +107,5 @@ Partial Class frmMessageBox
     Friend WithEvents lblTituloErro As System.Windows.Forms.Label
     Friend WithEvents txtErro As System.Windows.Forms.TextBox
     Friend WithEvents llbErro As System.Windows.Forms.LinkLabel
-    Friend WithEvents bntOk As System.Windows.Forms.Button
+    Friend WithEvents btnOk As System.Windows.Forms.Button
 End Class

@@ -19,7 +19,7 @@ Public Class frmMessageBox
 
 #End Region
 
-    Private Sub bntOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntOk.Click
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
 
         Me.Close()
 
