@@ -21,15 +21,15 @@ Public Class frmLogon
             diameter = diameter - (diameter Mod 10)
         End If
 
-        Dim arcRectTop As Rectangle = New Rectangle(0, Me.Height - diameter, diameter, diameter)
-        Dim arcRectBottom As Rectangle = New Rectangle(Me.Width - diameter + 1, Me.Height - diameter, diameter, diameter)
+        Dim arcRectBottomLeft As Rectangle = New Rectangle(0, Me.Height - diameter, diameter, diameter)
+        Dim arcRectBottomRight As Rectangle = New Rectangle(Me.Width - diameter + 1, Me.Height - diameter, diameter, diameter)
 
         path.AddArc(0, 0, diameter, diameter, 180, 90)
         path.AddArc(Me.Width - diameter + 1, 0, diameter, diameter, 270, 90)
         path.AddRectangle(New Rectangle(0, diameter / 2, Me.Width, Me.Height - diameter))
 
-        path.AddArc(arcRectTop, -270, 90)
-        path.AddArc(arcRectBottom, 360, 90)
+        path.AddArc(arcRectBottomLeft, -270, 90)
+        path.AddArc(arcRectBottomRight, 360, 90)
 
         Me.Region = New Region(path)
         path.Dispose()
