@@ -1,7 +1,7 @@
 Public Class frmMain
 
-    Dim treadMount As Threading.Thread
-    Dim treadUnmount As Threading.Thread
+    Dim threadMount As Threading.Thread
+    Dim threadUnmount As Threading.Thread
     Private Const WM_QUERYENDSESSION As Integer = &H11
     Public m_icoEnabled As Icon
     Public m_icoDisabled As Icon
