@@ -73,9 +73,9 @@ Partial Class frmMain
         Me.CallbackFileSystem.ProcessRestrictionsEnabled = False
         Me.CallbackFileSystem.SerializeCallbacks = False
         Me.CallbackFileSystem.StorageCharacteristics = 16
-        Me.CallbackFileSystem.StorageType = CType(0, CallbackFS.CbFsStorageType)
+        Me.CallbackFileSystem.StorageType = CallbackFS.CbFsStorageType.stDisk
         Me.CallbackFileSystem.Tag = Nothing
-        Me.CallbackFileSystem.ThreadPoolSize = CType(65535UI, UInteger)
+        Me.CallbackFileSystem.ThreadPoolSize = 65535UI
         Me.CallbackFileSystem.UseSystemCache = False
         '
         'NotifyIcon
