@@ -87,12 +87,12 @@ Public Class frmSettings
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
-        Dim bIsLogout As Boolean
+        Dim bIsLoggedIn As Boolean
 
         'verificando se o usuário está logado
-        bIsLogout = frmMain.StartToolStripMenuItem.Text = "Logout"
+        bIsLoggedIn = frmMain.StartToolStripMenuItem.Text = "Logout"
 
-        If bIsLogout Then
+        If bIsLoggedIn Then
             MessageBox.Show(SearchTxt("frmSettings@txtMessage1"), strPN, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
